@@ -4,7 +4,7 @@ Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
 Imports System.Web.UI.ScriptManager
-Imports System.Web.SessionState.IRequiresSessionState
+Imports System.Web.SessionState
 
 
 Imports Cylaza.Mediware.CAS.Domain
@@ -14,6 +14,7 @@ Imports Cylaza.Mediware.CAS.Domain.DietBLL
 
 Public Class Dietary_DietApproval
     Inherits System.Web.UI.Page
+    Implements IRequiresSessionState
 
     Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
     Protected WithEvents updateProgress1 As Global.System.Web.UI.UpdateProgress
@@ -137,7 +138,7 @@ Public Class Dietary_DietApproval
             End If
             RunScript("scrolltbl();", True)
             If DataExist = True Then
-                RunScript("$('#tblPatList tr:first-child').addClass('selectedCell');", True)
+                RunScript("$('#tblApproval tr.RwData:first').addClass('selectedCell');", True)
             End If
             RunScript("SetDatePicker();", True)
         Catch ex As Exception
