@@ -84,6 +84,7 @@ Namespace ASP
             writer.Write(vbCrLf &
                 "    <script type=""text/javascript"" src=""../jqueryui/js/jquery-1.9.0.js""></script>" & vbCrLf &
                 "    <script type=""text/javascript"" src=""../jqueryui/js/jquery-ui-1.10.0.custom.js""></script>" & vbCrLf &
+                "    <script type=""text/javascript"" src=""../Dietary/DietApproval.js""></script>" & vbCrLf &
                 "    ")
             parameterContainer.Controls(3).RenderControl(writer)
             writer.Write(vbCrLf &
@@ -560,7 +561,7 @@ Namespace ASP
             attributes.SetAttribute("title", "Clear")
             attributes.SetAttribute("Style", "padding: 1px;" & vbCrLf & "                                                cursor: pointer; top: 4px;")
             button.CssClass = "NewButton"
-            button.ImageUrl = "../Img/clear.png"
+            button.ImageUrl = "../img/clear.png"
             button.ToolTip = "Cancel  Diet"
             button.CommandName = "CancelDiet"
             AddHandler button.DataBinding, AddressOf __DataBinding__control20
