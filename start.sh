@@ -23,6 +23,7 @@ if [ ! -f src/App_Data/diet.db ]; then
 fi
 
 RUN=$(mktemp -d)
+chmod 755 "$RUN"  # nginx workers write request bodies under it
 sed -e "s|@PORT@|$PORT|g" -e "s|@FCGI_PORT@|$FCGI_PORT|g" -e "s|@SITE@|$PWD/src|g" -e "s|@RUN@|$RUN|g" nginx.conf > "$RUN/nginx.conf"
 fastcgi-mono-server4 /applications=/:"$PWD/src/" /socket=tcp:127.0.0.1:$FCGI_PORT &
 MONO_PID=$!
