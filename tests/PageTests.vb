@@ -105,8 +105,8 @@ Public Class PageTests
     <Fact>
     Public Sub AnErrorIsWrittenToTheLogFile()
         Dim logFile As String = Path.Combine(Path.GetDirectoryName(_site.DbFile), "ErrorLog.txt")
-        File.Delete(logFile)
+        Dim before As Integer = If(File.Exists(logFile), File.ReadAllText(logFile).Length, 0)
         Assert.Equal("{""d"":""""}", _browser.PageMethod("{""paramData"":{}}"))
-        Assert.Contains("Method : LoadPendList , Exception: The given key 'Dbsno' was not present", File.ReadAllText(logFile))
+        Assert.Contains("Method : LoadPendList , Exception: The given key 'Dbsno' was not present", File.ReadAllText(logFile).Substring(before))
     End Sub
 End Class
