@@ -15,7 +15,6 @@ Public Class Site
     Private ReadOnly _process As Process
 
     Public Sub New()
-        Database.CreateFresh(DbFile)
         Dim port As Integer = FreePort()
         BaseUrl = "http://127.0.0.1:" & port
         Dim info As New ProcessStartInfo("bash", "start.sh") With {.WorkingDirectory = RepoRoot, .UseShellExecute = False,
