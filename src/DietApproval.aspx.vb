@@ -133,7 +133,7 @@ Public Class Dietary_DietApproval
             RptrDietApp.DataBind()
             If Not dt Is Nothing Then
                 If dt.Rows.Count > 0 Then
-                    RunScript("LoadPendList('" & hdnFrstDbsno.Value & "','" & dt.Rows(0).Item("ADVANCE") & "','" & dt.Rows(0).Item("SETTLED") & "','" & dt.Rows(0).Item("REFUND") & "','" & dt.Rows(0).Item("BALANCE") & "','" & dt.Rows(0).Item("pt_no") & "','" & dt.Rows(0).Item("ptc_ptname") & "');", True)
+                    RunScript("LoadPendList('" & hdnFrstDbsno.Value & "','" & dt.Rows(0).Item("ADVANCE") & "','" & dt.Rows(0).Item("SETTLED") & "','" & dt.Rows(0).Item("REFUND") & "','" & dt.Rows(0).Item("BALANCE") & "','" & HttpUtility.JavaScriptStringEncode(dt.Rows(0).Item("pt_no")) & "','" & HttpUtility.JavaScriptStringEncode(dt.Rows(0).Item("ptc_ptname")) & "');", True)
                 End If
             End If
             RunScript("scrolltbl();", True)
@@ -179,11 +179,11 @@ Public Class Dietary_DietApproval
                     htmlData = htmlData + "<tr  class='RwData'>"
                     htmlData = htmlData + "<td id='thsl' class='tblRwIndx'>" & slno & "</td>"
                     If paramData.Item("DietGroup") = "Y" Then
-                        htmlData = htmlData + "<td>" & IIf(IsDBNull(obj("DGC_DESC")), "", obj("DGC_DESC")) & "</td>" ''Diet Group 
+                        htmlData = htmlData + "<td>" & HttpUtility.HtmlEncode(IIf(IsDBNull(obj("DGC_DESC")), "", obj("DGC_DESC"))) & "</td>" ''Diet Group 
                     End If
-                    htmlData = htmlData + "<td>" & obj("CSC_DESC") & "</td>"
-                    htmlData = htmlData + "<td>" & obj("DTC_DESC") & "</td>"
-                    htmlData = htmlData + "<td>" & obj("FIC_DESC") & "</td>"
+                    htmlData = htmlData + "<td>" & HttpUtility.HtmlEncode(obj("CSC_DESC")) & "</td>"
+                    htmlData = htmlData + "<td>" & HttpUtility.HtmlEncode(obj("DTC_DESC")) & "</td>"
+                    htmlData = htmlData + "<td>" & HttpUtility.HtmlEncode(obj("FIC_DESC")) & "</td>"
                     If IIf(IsDBNull(obj("Extra_Item")), "N", obj("Extra_Item")) = "Y" Then
                         htmlData = htmlData + "<td><div id='triangle-down'></div></td>"
                     Else

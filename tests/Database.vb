@@ -15,13 +15,15 @@ Public Module Database
 
     Public Sub CreateFresh(ByVal dbFile As String)
         File.Delete(dbFile)
-        Using con As New SqliteConnection("Data Source=" & dbFile)
+        For Each script As String In {"src/App_Data/schema.sql", "stubs/sample-data.sql"}
+            Execute(dbFile, File.ReadAllText(Path.Combine(RepoRoot, script)))
+        Next
+    End Sub
+
+    Public Sub Execute(ByVal dbFile As String, ByVal sql As String)
+        Using con As New SqliteConnection("Data Source=" & dbFile), cmd As New SqliteCommand(sql, con)
             con.Open()
-            For Each script As String In {"src/App_Data/schema.sql", "stubs/sample-data.sql"}
-                Using cmd As New SqliteCommand(File.ReadAllText(Path.Combine(RepoRoot, script)), con)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
+            cmd.ExecuteNonQuery()
         End Using
     End Sub
 End Module

@@ -30,6 +30,9 @@ Public Class PageTests
         Assert.Contains("LoadPendList('1','5000','1200','0','3800','P001','Anil Kumar');", html)
         Assert.Contains("SetDatePicker();", html)
         Assert.Contains("advance = parseFloat(advance).toFixed('2')", html)
+        Database.Execute(_site.DbFile, "UPDATE PATIENT SET PTC_PTNAME = 'Anil D''Souza' WHERE PT_NO = 'P001'")
+        Dim stored As String = _browser.Get(Page)
+        Assert.Contains("LoadPendList('1','5000','1200','0','3800','P001','Anil D\u0027Souza');", stored)
     End Sub
 
     <Fact>
@@ -63,6 +66,8 @@ Public Class PageTests
         Assert.Contains("Diet group", grouped)
         Assert.Contains("Cardiac", grouped)
         Assert.Contains("triangle-down", grouped)
+        Database.Execute(_site.DbFile, "UPDATE DIET_BOOKING_ITEM SET FIC_DESC = 'Tea <with milk>' WHERE DBI_SLNO = 1")
+        Assert.Contains("Tea &lt;with milk&gt;", _browser.PageMethod("{""paramData"":{""Dbsno"":""1"",""DietGroup"":"""",""Dietstaus"":""""}}"))
         Assert.Contains("No data available in table", _browser.PageMethod("{""paramData"":{""Dbsno"":""999"",""DietGroup"":"""",""Dietstaus"":""""}}"))
     End Sub
 
