@@ -285,6 +285,7 @@ Public Class Dietary_DietApproval
             RunScript("scrolltbl();", True)
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " + System.Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to save');", False)
         End Try
     End Sub
 
@@ -316,6 +317,7 @@ Public Class Dietary_DietApproval
             End If
         Catch ex As Exception
             _gen.AddToLogFile("Method : " + System.Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Failed to Cancel');", False)
         End Try
         LoadApprovalPendList()
     End Sub
