@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports Xunit
 
 ''' <summary>The page's jobs over HTTP against the site as ./start.sh serves it; the sample database is fresh for each test.</summary>
@@ -30,9 +31,15 @@ Public Class PageTests
         Assert.Contains("LoadPendList('1','5000','1200','0','3800','P001','Anil Kumar');", html)
         Assert.Contains("SetDatePicker();", html)
         Assert.Contains("advance = parseFloat(advance).toFixed('2')", html)
-        Database.Execute(_site.DbFile, "UPDATE PATIENT SET PTC_PTNAME = 'Anil D''Souza' WHERE PT_NO = 'P001'")
+        Dim header As String = Regex.Match(html, "<tr class=""header"">[\s\S]*?</tr>").Value
+        Dim firstRow As String = Regex.Match(html, "<tr class=""RwData"">[\s\S]*?</tr>").Value
+        Assert.Equal(Regex.Matches(firstRow, "<td(?! style=""display: none;"")").Count, Regex.Matches(header, "<th").Count)
+
+        Database.Execute(_site.DbFile, "UPDATE PATIENT SET PTC_PTNAME = 'Anil D''Souza' WHERE PT_NO = 'P001';" &
+                         "UPDATE DIET_BOOKING SET DBC_DIETTYPE = NULL WHERE DB_SLNO = 3")
         Dim stored As String = _browser.Get(Page)
         Assert.Contains("LoadPendList('1','5000','1200','0','3800','P001','Anil D\u0027Souza');", stored)
+        Assert.Contains("<div id=""square"" class='dispnone'>", stored)
     End Sub
 
     <Fact>

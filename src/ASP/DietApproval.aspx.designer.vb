@@ -427,7 +427,16 @@ Namespace ASP
                 "                                                    IP No" & vbCrLf &
                 "                                                </th>" & vbCrLf &
                 "                                                <th style=""width: 7%; text-align: left"">" & vbCrLf &
+                "                                                    Date" & vbCrLf &
+                "                                                </th>" & vbCrLf &
+                "                                                <th style=""width: 7%; text-align: left"">" & vbCrLf &
+                "                                                    Bed No" & vbCrLf &
+                "                                                </th>" & vbCrLf &
+                "                                                <th style=""width: 7%; text-align: left"">" & vbCrLf &
                 "                                                    Patient Name" & vbCrLf &
+                "                                                </th>" & vbCrLf &
+                "                                                <th style=""width: 3%; text-align: left"">" & vbCrLf &
+                "                                                    Diet Type" & vbCrLf &
                 "                                                </th>" & vbCrLf &
                 "                                                <th style=""width: 7%; text-align: left"">" & vbCrLf &
                 "                                                    Total Calorie" & vbCrLf &
@@ -505,8 +514,8 @@ Namespace ASP
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
-            literal.SetDataBoundString(0, Convert.ToString(IIf(item.DataItem("DBC_DIETTYPE") = "V", "classVSquare", IIf(item.DataItem("DBC_DIETTYPE") = "N", "classNVSquare", "dispnone")), CultureInfo.CurrentCulture))
-            literal.SetDataBoundString(1, Convert.ToString(IIf(item.DataItem("DBC_DIETTYPE") = "V", "classVCircle", IIf(item.DataItem("DBC_DIETTYPE") = "N", "classNVCircle", "dispnone")), CultureInfo.CurrentCulture))
+            literal.SetDataBoundString(0, Convert.ToString(IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "V", "classVSquare", IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "N", "classNVSquare", "dispnone")), CultureInfo.CurrentCulture))
+            literal.SetDataBoundString(1, Convert.ToString(IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "V", "classVCircle", IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "N", "classNVCircle", "dispnone")), CultureInfo.CurrentCulture))
             literal.SetDataBoundString(2, HttpUtility.HtmlEncode(Convert.ToString(item.DataItem("DBN_TOTALCALORY"), CultureInfo.CurrentCulture)))
         End Sub
 
