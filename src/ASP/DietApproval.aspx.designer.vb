@@ -196,7 +196,7 @@ Namespace ASP
                 "            });" & vbCrLf &
                 vbCrLf &
                 vbCrLf &
-                "            $('.ui-widget-overlay').live(""click"", function () {" & vbCrLf &
+                "            $(document).on(""click"", '.ui-widget-overlay', function () {" & vbCrLf &
                 "                $('#ipdvadv').dialog('close');" & vbCrLf &
                 "            });" & vbCrLf &
                 vbCrLf &
@@ -209,7 +209,7 @@ Namespace ASP
                 vbCrLf &
                 "        function showvistpopup() {" & vbCrLf &
                 vbCrLf &
-                "            $('div[id$=dvbaypopup]').remove();" & vbCrLf &
+                "            $('div[id$=dvbaypopup]').filter('.ui-dialog-content').dialog('destroy');" & vbCrLf &
                 "            var mheight = document.documentElement.clientHeight - 100;" & vbCrLf &
                 vbCrLf &
                 vbCrLf &
@@ -233,7 +233,7 @@ Namespace ASP
                 "            $('#dvbaypopup').dialog('open');" & vbCrLf &
                 vbCrLf &
                 vbCrLf &
-                "            $('.ui-widget-overlay').live(""click"", function () {" & vbCrLf &
+                "            $(document).on(""click"", '.ui-widget-overlay', function () {" & vbCrLf &
                 "                $('#dvbaypopup').dialog('close');" & vbCrLf &
                 vbCrLf &
                 "            });" & vbCrLf &
@@ -249,7 +249,7 @@ Namespace ASP
                 "        }" & vbCrLf &
                 vbCrLf &
                 "        function cell1() {" & vbCrLf &
-                "            $('.editbtn').live(""click"", function () {" & vbCrLf &
+                "            $(document).on(""click"", '.editbtn', function () {" & vbCrLf &
                 vbCrLf &
                 "                var dboslno = $(this).closest('tr').find(""input[id$=hdndbslno]"").val();" & vbCrLf &
                 "                var rostatus = $(this).closest('tr').find(""input[id$=HidTotalCalorie]"").val();" & vbCrLf &
