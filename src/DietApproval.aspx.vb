@@ -57,8 +57,7 @@ Public Class Dietary_DietApproval
             LoadApprovalPendList()
             LoadSpecificRights()
         End If
-        Dim sD As New PharmacyStoreBLL
-        Dim dt As DataTable = sD.GetInventorySettingsForHospital()
+        Dim dt As DataTable = _storeBLL.GetInventorySettingsForHospital()
         If dt.Rows.Count > 0 Then
             InveDecimal = dt.Rows(0)("HON_INVENTORYDECIMAL")
             ADecimal = dt.Rows(0)("HON_DECIMAL")
@@ -251,7 +250,6 @@ Public Class Dietary_DietApproval
                 If rdnPending.Checked = True Then
                     DietAppStatus = "Y"
                     For i = 0 To RptrDietApp.Items.Count - 1
-                        ChkApprove = New HtmlInputCheckBox
                         ChkApprove = .Items(i).FindControl("chkApprove")
 
                         If ChkApprove.Checked = True Then
@@ -261,10 +259,9 @@ Public Class Dietary_DietApproval
                     Next
                 ElseIf rdnApproved.Checked = True AndAlso HasDietRights() Then
                     For i = 0 To RptrDietApp.Items.Count - 1
-                        Dim ChkApprovea As New HtmlInputCheckBox
-                        ChkApprovea = .Items(i).FindControl("chkApprove")
+                        ChkApprove = .Items(i).FindControl("chkApprove")
 
-                        If ChkApprovea.Checked = False Then
+                        If ChkApprove.Checked = False Then
                             hdnFldDbslno = .Items(i).FindControl("hdndbslno")
                             DietApprovedlist.Add(hdnFldDbslno.Value.Trim)
                         End If
@@ -299,14 +296,12 @@ Public Class Dietary_DietApproval
             Case "CancelDiet"
                 Dim sADDs As String = e.CommandArgument
                 hdncanceldiet.Value = sADDs
-                Dim pnlGenFun As New GenFunction()
-                pnlGenFun.RunScript(Me, "CancelRequest('" & sADDs & "');", True)
+                _genFun.RunScript(Me, "CancelRequest('" & sADDs & "');", True)
         End Select
         hdnCancelActionFor.Value = e.CommandName
     End Sub
 
     Protected Sub btnForDietCancel_ServerClick(sender As Object, e As EventArgs) Handles btnForDietCancel.ServerClick
-        Dim _gen As New GenFunction
         Try
             Dim AD As New DietApprovalBLL
             If AD.CancelDiet(hdncanceldiet.Value.Trim, "", "") = True Then
@@ -316,7 +311,7 @@ Public Class Dietary_DietApproval
                 RunScript("ShowError('Error','Failed to Cancel');", False)
             End If
         Catch ex As Exception
-            _gen.AddToLogFile("Method : " + System.Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " + System.Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Error','Failed to Cancel');", False)
         End Try
         LoadApprovalPendList()
@@ -359,7 +354,6 @@ Public Class Dietary_DietApproval
     Private Function LoadSpecificRights() As Boolean
         Dim oMenu As New MenuBLL
         Dim dt As New DataTable
-        Dim ogen As New GenFunction
         Try
             dt = oMenu.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "DT", "S", "")
             If dt.Rows.Count > 0 Then
@@ -372,7 +366,7 @@ Public Class Dietary_DietApproval
             End If
             Return True
         Catch ex As Exception
-            ogen.AddToLogFile("Method : " + System.Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " + System.Reflection.MethodInfo.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
             Return False
         End Try
 
