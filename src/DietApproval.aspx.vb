@@ -239,7 +239,7 @@ Public Class Dietary_DietApproval
     End Sub
     Private Sub SaveDietApproval()
 
-        Dim BAL As New DietApprovalBLL()
+        Dim BLL As New DietApprovalBLL()
 
         Dim DietApprovedlist As New List(Of String)
         Dim DietAppStatus As String = ""
@@ -270,7 +270,7 @@ Public Class Dietary_DietApproval
             End With
 
             If DietApprovedlist.Count > 0 Then
-                If BAL.SaveDietApproval(DietApprovedlist, DietAppStatus) = True Then
+                If BLL.SaveDietApproval(DietApprovedlist, DietAppStatus) = True Then
                     RunScript("ShowSuccess('Data updated successfully');", False)
                     LoadApprovalPendList()
                 Else
@@ -291,20 +291,20 @@ Public Class Dietary_DietApproval
     End Sub
 
     Protected Sub RptrDietApp_ItemCommand(source As Object, e As RepeaterCommandEventArgs) Handles RptrDietApp.ItemCommand
-        Dim commandArgs As String = e.CommandName
-        Select Case commandArgs
+        Dim commandName As String = e.CommandName
+        Select Case commandName
             Case "CancelDiet"
-                Dim sADDs As String = e.CommandArgument
-                hdncanceldiet.Value = sADDs
-                _genFun.RunScript(Me, "CancelRequest('" & sADDs & "');", True)
+                Dim dbslno As String = e.CommandArgument
+                hdncanceldiet.Value = dbslno
+                _genFun.RunScript(Me, "CancelRequest('" & dbslno & "');", True)
         End Select
         hdnCancelActionFor.Value = e.CommandName
     End Sub
 
     Protected Sub btnForDietCancel_ServerClick(sender As Object, e As EventArgs) Handles btnForDietCancel.ServerClick
         Try
-            Dim AD As New DietApprovalBLL
-            If AD.CancelDiet(hdncanceldiet.Value.Trim, "", "") = True Then
+            Dim BLL As New DietApprovalBLL
+            If BLL.CancelDiet(hdncanceldiet.Value.Trim, "", "") = True Then
                 RunScript("ShowError('Info','Diet Cancelled successfully');", False)
                 LoadApprovalPendList()
             Else
@@ -320,8 +320,8 @@ Public Class Dietary_DietApproval
     Protected Sub RptrDietApp_ItemDataBound(sender As Object, e As RepeaterItemEventArgs) Handles RptrDietApp.ItemDataBound
         If (e.Item.ItemType = ListItemType.Header) Then
             If rdnApproved.Checked = True Then ''' Hide Items selection 
-                Dim chk As HtmlTableCell = CType(e.Item.FindControl("thItem"), HtmlTableCell)
-                chk.Visible = False
+                Dim thItem As HtmlTableCell = CType(e.Item.FindControl("thItem"), HtmlTableCell)
+                thItem.Visible = False
                 Dim chkbox As HtmlInputCheckBox = CType(e.Item.FindControl("ChkMarkall"), HtmlInputCheckBox)
                 chkbox.Checked = True
                 If HasDietRights() Then
@@ -332,10 +332,10 @@ Public Class Dietary_DietApproval
             End If
         End If
         If (e.Item.ItemType = ListItemType.Item) Or (e.Item.ItemType = ListItemType.AlternatingItem) Then
-            Dim ItemApp As HtmlInputHidden = CType(e.Item.FindControl("hdnApproval"), HtmlInputHidden)
-            If ItemApp.Value = "Y" Then
-                Dim ChekApp As HtmlInputCheckBox = CType(e.Item.FindControl("chkApprove"), HtmlInputCheckBox)
-                ChekApp.Checked = True
+            Dim hdnApproval As HtmlInputHidden = CType(e.Item.FindControl("hdnApproval"), HtmlInputHidden)
+            If hdnApproval.Value = "Y" Then
+                Dim chkApprove As HtmlInputCheckBox = CType(e.Item.FindControl("chkApprove"), HtmlInputCheckBox)
+                chkApprove.Checked = True
             End If
             If rdnApproved.Checked = True Then
                 Dim oTD As HtmlTableCell = CType(e.Item.FindControl("tdItems"), HtmlTableCell)
