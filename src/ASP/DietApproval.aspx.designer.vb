@@ -9,7 +9,7 @@ Namespace ASP
         Inherits Global.Dietary_DietApproval
 
         Private Shared initialized As Boolean
-        Private Shared fileDependencies As Object
+        Private Shared wrappedFileDependencies As Object
 
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/Dietary/DietApproval.aspx"
@@ -17,7 +17,7 @@ Namespace ASP
                 Dim dependencies(1) As String
                 dependencies(0) = "~/Dietary/DietApproval.aspx"
                 dependencies(1) = "~/Dietary/DietApproval.aspx.vb"
-                fileDependencies = GetWrappedFileDependencies(dependencies)
+                wrappedFileDependencies = GetWrappedFileDependencies(dependencies)
                 initialized = True
             End If
         End Sub
@@ -467,11 +467,11 @@ Namespace ASP
             literal.SetStaticString(3, vbCrLf & "                                            </div>" & vbCrLf & "                                        </td>" & vbCrLf & "                                        <td>" & vbCrLf & "                                            <div style=""text-align: left;"">" & vbCrLf & "                                                ")
             literal.SetStaticString(4, vbCrLf & "                                            </div>" & vbCrLf & "                                        </td>" & vbCrLf & "                                        <td>" & vbCrLf & "                                            <div style=""text-align: left;"">" & vbCrLf & "                                                ")
             literal.SetStaticString(5, vbCrLf & "                                                ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control13
+            AddHandler literal.DataBinding, AddressOf BindRowLiteral
             Return literal
         End Function
 
-        Public Sub __DataBind__control13(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindRowLiteral(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -488,11 +488,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnptname"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control14
+            AddHandler hidden.DataBinding, AddressOf BindHdnPtName
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control14(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnPtName(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -506,11 +506,11 @@ Namespace ASP
             literal.SetStaticString(1, "'>" & vbCrLf & "                                                <div id=""circle"" class='")
             literal.SetStaticString(2, "'>" & vbCrLf & "                                                </div>" & vbCrLf & "                                            </div>" & vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""text-align: left;"">" & vbCrLf & "                                            <div>" & vbCrLf & "                                                ")
             literal.SetStaticString(3, vbCrLf & "                                            </div>" & vbCrLf & "                                            ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control15
+            AddHandler literal.DataBinding, AddressOf BindDietTypeLiteral
             Return literal
         End Function
 
-        Public Sub __DataBind__control15(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindDietTypeLiteral(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -525,11 +525,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "HidTotalCalorie"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control16
+            AddHandler hidden.DataBinding, AddressOf BindHidTotalCalorie
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control16(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHidTotalCalorie(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -541,11 +541,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                        </td>" & vbCrLf & "                                        <td style=""text-align: left;"">" & vbCrLf & "                                            <div>" & vbCrLf & "                                                ")
             literal.SetStaticString(1, vbCrLf & "                                            </div>" & vbCrLf & "                                        </td>" & vbCrLf & "                                        " & vbCrLf & "                                        <td style=""text-align: left; align-content: flex-start;"">" & vbCrLf & "                                            <div>" & vbCrLf & "                                                ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control17
+            AddHandler literal.DataBinding, AddressOf BindRemarksLiteral
             Return literal
         End Function
 
-        Public Sub __DataBind__control17(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindRemarksLiteral(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -573,11 +573,11 @@ Namespace ASP
             button.ImageUrl = "../img/clear.png"
             button.ToolTip = "Cancel  Diet"
             button.CommandName = "CancelDiet"
-            AddHandler button.DataBinding, AddressOf __DataBinding__control20
+            AddHandler button.DataBinding, AddressOf BindBtnCancel
             Return button
         End Function
 
-        Public Sub __DataBinding__control20(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindBtnCancel(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim button As ImageButton = DirectCast(sender, ImageButton)
             item = DirectCast(button.BindingContainer, RepeaterItem)
@@ -608,11 +608,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdndbslno"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control21
+            AddHandler hidden.DataBinding, AddressOf BindHdnDbSlNo
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control21(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnDbSlNo(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -625,11 +625,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnAdvance"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control22
+            AddHandler hidden.DataBinding, AddressOf BindHdnAdvance
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control22(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnAdvance(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -642,11 +642,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnSettled"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control23
+            AddHandler hidden.DataBinding, AddressOf BindHdnSettled
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control23(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnSettled(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -659,11 +659,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnRefund"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control24
+            AddHandler hidden.DataBinding, AddressOf BindHdnRefund
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control24(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnRefund(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -676,11 +676,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnBalance"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control25
+            AddHandler hidden.DataBinding, AddressOf BindHdnBalance
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control25(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnBalance(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -693,11 +693,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnPtNo"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control26
+            AddHandler hidden.DataBinding, AddressOf BindHdnPtNo
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control26(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnPtNo(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -710,11 +710,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnPatName"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control27
+            AddHandler hidden.DataBinding, AddressOf BindHdnPatName
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control27(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnPatName(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -727,11 +727,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnipno"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control28
+            AddHandler hidden.DataBinding, AddressOf BindHdnIpNo
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control28(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnIpNo(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -744,11 +744,11 @@ Namespace ASP
             Dim attributes As IAttributeAccessor = hidden
             attributes.SetAttribute("type", "hidden")
             hidden.ID = "hdnApproval"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control29
+            AddHandler hidden.DataBinding, AddressOf BindHdnApproval
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control29(ByVal sender As Object, ByVal e As EventArgs)
+        Public Sub BindHdnApproval(ByVal sender As Object, ByVal e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -1108,7 +1108,7 @@ Namespace ASP
         Protected Overrides Sub FrameworkInitialize()
             MyBase.FrameworkInitialize()
             BuildControlTree(Me)
-            AddWrappedFileDependencies(fileDependencies)
+            AddWrappedFileDependencies(wrappedFileDependencies)
             Request.ValidateInput()
         End Sub
 
