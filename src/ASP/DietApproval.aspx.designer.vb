@@ -94,7 +94,6 @@ Namespace ASP
             writer.Write("';" & vbCrLf &
                 vbCrLf &
                 "        function ShowCancelDietConfirmMsg(action, Dbslno) {" & vbCrLf &
-                "            var DboSlNo = Dbslno;" & vbCrLf &
                 "            var dboAction = """";" & vbCrLf &
                 "            var ConfirmMsg = """";" & vbCrLf &
                 "            var ShowMsg = """"" & vbCrLf &
@@ -117,12 +116,12 @@ Namespace ASP
                 "                        $(this).dialog(""close"");" & vbCrLf &
                 "                        $.ajax({" & vbCrLf &
                 "                            url: ""../Dietary/Diet_Approval_Sql.aspx/CancelDietBydbo""," & vbCrLf &
-                "                            data: ""{'DboSlNo':'"" + DboSlNo + ""','DboAction':'"" + action + ""'}""," & vbCrLf &
+                "                            data: ""{'DboSlNo':'"" + Dbslno + ""','DboAction':'"" + action + ""'}""," & vbCrLf &
                 "                            dataType: ""json""," & vbCrLf &
                 "                            type: ""POST""," & vbCrLf &
                 "                            contentType: ""application/json; charset=utf-8""," & vbCrLf &
-                "                            success: function (demo) {" & vbCrLf &
-                "                                var data = demo.d;" & vbCrLf &
+                "                            success: function (response) {" & vbCrLf &
+                "                                var data = response.d;" & vbCrLf &
                 "                                if (data.length > 0) {" & vbCrLf &
                 "                                    ShowMessageBox('', data, 'Message');" & vbCrLf &
                 "                                    return;" & vbCrLf &
@@ -213,7 +212,6 @@ Namespace ASP
                 "            var mheight = document.documentElement.clientHeight - 100;" & vbCrLf &
                 vbCrLf &
                 vbCrLf &
-                "            var divHeight = """";" & vbCrLf &
                 "            $('#dvbaypopup').dialog({" & vbCrLf &
                 "                autoOpen: false," & vbCrLf &
                 "                modal: true," & vbCrLf &
@@ -240,8 +238,8 @@ Namespace ASP
                 vbCrLf &
                 "        }" & vbCrLf &
                 vbCrLf &
-                "        function Imgcancel_Diet(dboAction) {" & vbCrLf &
-                "            var dboslno = $(dboAction).attr('deboslno');" & vbCrLf &
+                "        function Imgcancel_Diet(img) {" & vbCrLf &
+                "            var dboslno = $(img).attr('deboslno');" & vbCrLf &
                 vbCrLf &
                 "            var Action = ""CancelDiet"";" & vbCrLf &
                 "            ShowCancelDietConfirmMsg(Action, dboslno);" & vbCrLf &
@@ -477,7 +475,7 @@ Namespace ASP
             item = DirectCast(literal.BindingContainer, RepeaterItem)
             literal.SetDataBoundString(0, Convert.ToString(item.ItemIndex + 1, CultureInfo.CurrentCulture))
             literal.SetDataBoundString(1, HttpUtility.HtmlEncode(Convert.ToString(item.DataItem("pt_no"), CultureInfo.CurrentCulture)))
-            literal.SetDataBoundString(2, HttpUtility.HtmlEncode(Convert.ToString(Format(item.DataItem("dbd_date"), "dd/MM/yyyy"), CultureInfo.CurrentCulture)))
+            literal.SetDataBoundString(2, HttpUtility.HtmlEncode(Format(item.DataItem("dbd_date"), "dd/MM/yyyy")))
             literal.SetDataBoundString(3, HttpUtility.HtmlEncode(Convert.ToString(item.DataItem("BDC_NO"), CultureInfo.CurrentCulture)))
             literal.SetDataBoundString(4, HttpUtility.HtmlEncode(Convert.ToString(item.DataItem("ptc_ptname"), CultureInfo.CurrentCulture)))
         End Sub
