@@ -512,8 +512,9 @@ Namespace ASP
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
-            literal.SetDataBoundString(0, Convert.ToString(IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "V", "classVSquare", IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "N", "classNVSquare", "dispnone")), CultureInfo.CurrentCulture))
-            literal.SetDataBoundString(1, Convert.ToString(IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "V", "classVCircle", IIf(Convert.ToString(item.DataItem("DBC_DIETTYPE")) = "N", "classNVCircle", "dispnone")), CultureInfo.CurrentCulture))
+            Dim dietType As String = Convert.ToString(item.DataItem("DBC_DIETTYPE"))
+            literal.SetDataBoundString(0, Convert.ToString(IIf(dietType = "V", "classVSquare", IIf(dietType = "N", "classNVSquare", "dispnone")), CultureInfo.CurrentCulture))
+            literal.SetDataBoundString(1, Convert.ToString(IIf(dietType = "V", "classVCircle", IIf(dietType = "N", "classNVCircle", "dispnone")), CultureInfo.CurrentCulture))
             literal.SetDataBoundString(2, HttpUtility.HtmlEncode(Convert.ToString(item.DataItem("DBN_TOTALCALORY"), CultureInfo.CurrentCulture)))
         End Sub
 
